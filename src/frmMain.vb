@@ -276,7 +276,7 @@ Partial Public Class frmMain
             ' Backspace.
             Case "1" To "9"
                 If UserSudokuMatrix(MatrixIndex - 1) = 0 Then
-                    tmpUserInput = CInt(Chr(AscW(e.KeyChar)))
+                    tmpUserInput = CInt(CStr(Chr(AscW(e.KeyChar))))
                     obcmd.ForeColor = Color.Blue
                     obcmd.Text = tmpUserInput
                     UserSolvingSudokuMatrix(MatrixIndex - 1) = tmpUserInput
