@@ -26,9 +26,10 @@ Module _Trial
             If Today < FirstTry Then LeftPeriod = 0
             LeftTrialPeriod = CStr(LeftPeriod)
             ' The first run plus the days used must equal today. For example, a first run 3 days
-            ' ago must leave 27. Any mismatch zeroes the count.
+            ' ago must leave 27. Any mismatch zeroes the count, and a count of 0 or less (a run
+            ' on day 30 or later) ends the trial.
             If FirstTry.AddDays(30 - LeftPeriod) <> Today Then LeftPeriod = 0
-            If LeftPeriod = 0 Then
+            If LeftPeriod <= 0 Then
                 TrialOK = False
                 Exit Sub
             End If

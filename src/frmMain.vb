@@ -479,13 +479,13 @@ Partial Public Class frmMain
     Private Sub btnBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuy.Click
         Dim url As Object
         url = Registry.regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
-        ' An empty registry value falls back to the built-in address. Process.Start opens it with
-        ' the system's default handler.
+        ' An empty registry value falls back to the built-in address. xdg-open hands it to the
+        ' desktop's web browser.
         If url = "" Then
             url = "https://www.regnow.com/softsell/nph-softsell.cgi?item=YOUR-ITEM-ID"
         End If
 
-        System.Diagnostics.Process.Start(url)
+        System.Diagnostics.Process.Start("xdg-open", url)
 
     End Sub
 End Class

@@ -56,7 +56,7 @@ Public Class frmStart
         aa = regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
         ' An empty or Nothing result means no stored page, so the default one is used.
         If aa = "" Then aa = "https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"
-        Process.Start(aa)
+        Process.Start("xdg-open", aa)
     End Sub
 
     Private Sub btnTrialAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrialAbout.Click

@@ -362,6 +362,6 @@ Public Class frmUser
 			url = "https://www.regnow.com/softsell/nph-softsell.cgi?item=14909-1"
 		End If
 
-		Process.Start(url)
+		Process.Start("xdg-open", url)
 	End Sub
 End Class

@@ -10,7 +10,19 @@ Module Helpers
         OnForm(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T)))
     End Sub
 
+    ''' <summary>Closes every window when a test waits for one that never opens.</summary>
+    Private WithEvents Watchdog As New Timer() With {.Interval = 20000}
+
+    Private Sub Watchdog_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watchdog.Tick
+        Watchdog.Stop()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+            f.Close()
+        Next
+    End Sub
+
     Sub OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form))
+        Watchdog.Stop()
+        Watchdog.Start()
         Dim handler As EventHandler = Nothing
         handler = Sub(s, e)
                       Dim found As Form = Nothing
@@ -46,6 +58,20 @@ Module Helpers
                             End Sub)
         frmStart.Main()
     End Sub
+
+    Sub WriteTrialFile(ByVal firstRun As Date, ByVal left As Integer, ByVal lastRun As Date)
+        DeleteTrialFile()
+        IO.File.WriteAllLines(FileName, {CStr(firstRun), CStr(left), CStr(lastRun)})
+    End Sub
+
+    ''' <summary>Waits for the browser stand-in to record an address, and returns the record.</summary>
+    Function BrowserRecord(ByVal path As String) As String
+        For i As Integer = 1 To 100
+            If IO.File.Exists(path) AndAlso IO.File.ReadAllText(path) <> "" Then Return IO.File.ReadAllText(path).Trim()
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
 
     Sub DeleteTrialFile()
         If IO.File.Exists(FileName) Then
