@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 
 ''' <summary>
 ''' The program's windows are modal and block the calling test, so a test says beforehand what
@@ -11,6 +12,7 @@ Module Helpers
     End Sub
 
     ''' <summary>Closes every window when a test waits for one that never opens.</summary>
+    Private Failure As ExceptionDispatchInfo
     Private WithEvents Watchdog As New Timer() With {.Interval = 20000}
 
     Private Sub Watchdog_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watchdog.Tick
@@ -31,7 +33,13 @@ Module Helpers
                       Next
                       If found Is Nothing Then Exit Sub
                       RemoveHandler Application.Idle, handler
-                      act(found)
+                      Try
+                          act(found)
+                      Catch ex As Exception
+                          ' A failed check closes every window, so that the test ends and reports it.
+                          If Failure Is Nothing Then Failure = ExceptionDispatchInfo.Capture(ex)
+                          Watchdog_Tick(Nothing, Nothing)
+                      End Try
                   End Sub
         AddHandler Application.Idle, handler
     End Sub
@@ -56,8 +64,68 @@ Module Helpers
                                     f.Close()
                                 End Try
                             End Sub)
+        Failure = Nothing
         frmStart.Main()
+        If Failure IsNot Nothing Then Failure.Throw()
     End Sub
+
+    ''' <summary>Starts the program and opens the Play window from the start window.</summary>
+    Sub Play(ByVal act As Action(Of frmMain))
+        DeleteTrialFile()
+        RunProgram(Sub(s)
+                       OnForm(Of frmMain)(Sub(m)
+                                              Try
+                                                  act(m)
+                                              Finally
+                                                  m.Close()
+                                              End Try
+                                          End Sub)
+                       s.cmdPlay.PerformClick()
+                   End Sub)
+    End Sub
+
+    ''' <summary>Starts the program and opens the Create window from the start window.</summary>
+    Sub Create(ByVal act As Action(Of frmUser))
+        DeleteTrialFile()
+        RunProgram(Sub(s)
+                       OnForm(Of frmUser)(Sub(u)
+                                              Try
+                                                  act(u)
+                                              Finally
+                                                  u.Close()
+                                              End Try
+                                          End Sub)
+                       s.cmdCreate.PerformClick()
+                   End Sub)
+    End Sub
+
+    ''' <summary>A click on a cell, answered on the number pad by the button that pick names.</summary>
+    Sub ClickCell(ByVal cell As Control, ByVal Optional pick As Func(Of PopUp, Button) = Nothing)
+        If pick IsNot Nothing Then OnForm(Of PopUp)(Sub(p) pick(p).PerformClick())
+        Raise(cell, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    End Sub
+
+    Sub TypeInCell(ByVal cell As Control, ByVal key As Char)
+        Raise(cell, "OnKeyPress", New KeyPressEventArgs(key))
+    End Sub
+
+    Private Sub Raise(ByVal c As Control, ByVal method As String, ByVal args As EventArgs)
+        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {args})
+    End Sub
+
+    ''' <summary>The digits 1-9 that no filled peer (row, column, box) of cell i holds, as "*1*5*".</summary>
+    Function Candidates(ByVal grid As Integer(), ByVal i As Integer) As String
+        Dim result As String = "*"
+        For d As Integer = 1 To 9
+            Dim free As Boolean = True
+            For j As Integer = 0 To 80
+                If j <> i AndAlso grid(j) = d AndAlso (j \ 9 = i \ 9 OrElse j Mod 9 = i Mod 9 OrElse
+                    (j \ 27 = i \ 27 AndAlso (j Mod 9) \ 3 = (i Mod 9) \ 3)) Then free = False
+            Next
+            If free Then result &= d & "*"
+        Next
+        Return If(result = "*", "", result)
+    End Function
 
     Sub WriteTrialFile(ByVal firstRun As Date, ByVal left As Integer, ByVal lastRun As Date)
         DeleteTrialFile()
