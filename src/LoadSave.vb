@@ -29,7 +29,7 @@ Public Class LoadSave
         MyFiles = Directory.GetFiles(SavedFilesPath)
         For i = 0 To MyFiles.Length - 1
             ' The list shows bare file names, without the folder.
-            FileN = MyFiles(i).Replace(SavedFilesPath & "\", "")
+            FileN = Path.GetFileName(MyFiles(i))
             lstFile.Items.Add(FileN)
         Next
     End Sub

@@ -455,10 +455,17 @@ Partial Public Class frmMain
         End If
         If Selectedfile = True Then
             Dim MatrixIndex As Integer
+            ' The loaded givens are solved (SetCheckSolution sets no cell for row -1), so that
+            ' check and solution judge the loaded puzzle.
+            SetCheckSolution(-1, -1, 0)
+            CheckOtherSolution()
+            SudokuMatrixStartNumbers = 0
             For MatrixIndex = 0 To 80
+                SudokuMatrix(MatrixIndex) = CheckSolution(Int(MatrixIndex / 9), MatrixIndex Mod 9)
                 ' Givens are shown in black and the player's entries in blue, matching the colours
                 ' used during play.
                 If UserSudokuMatrix(MatrixIndex) <> 0 Then
+                    SudokuMatrixStartNumbers += 1
                     Panel1.Controls(MatrixIndex).ForeColor = Color.Black
                     Panel1.Controls(MatrixIndex).Text = UserSudokuMatrix(MatrixIndex)
                 ElseIf UserSudokuMatrix(MatrixIndex) = 0 And UserSolvingSudokuMatrix(MatrixIndex) <> 0 Then

@@ -13,13 +13,14 @@ Module Helpers
 
     ''' <summary>Closes every window when a test waits for one that never opens.</summary>
     Private Failure As ExceptionDispatchInfo
+    Private ReadOnly Pending As New List(Of EventHandler)
     Private WithEvents Watchdog As New Timer() With {.Interval = 20000}
 
     Private Sub Watchdog_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watchdog.Tick
-        Watchdog.Stop()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
             f.Close()
         Next
+        If Application.OpenForms.Count = 0 Then Application.ExitThread()
     End Sub
 
     Sub OnForm(ByVal match As Func(Of Form, Boolean), ByVal act As Action(Of Form))
@@ -33,14 +34,15 @@ Module Helpers
                       Next
                       If found Is Nothing Then Exit Sub
                       RemoveHandler Application.Idle, handler
+                      Pending.Remove(handler)
                       Try
                           act(found)
                       Catch ex As Exception
-                          ' A failed check closes every window, so that the test ends and reports it.
+                          ' Kept for the test to throw once the program has ended.
                           If Failure Is Nothing Then Failure = ExceptionDispatchInfo.Capture(ex)
-                          Watchdog_Tick(Nothing, Nothing)
                       End Try
                   End Sub
+        Pending.Add(handler)
         AddHandler Application.Idle, handler
     End Sub
 
@@ -57,6 +59,11 @@ Module Helpers
 
     ''' <summary>Starts the program at frmStart.Main and runs act on the start window.</summary>
     Sub RunProgram(ByVal act As Action(Of frmStart))
+        ' What an earlier test waited for and never saw is not for this one.
+        For Each handler As EventHandler In Pending
+            RemoveHandler Application.Idle, handler
+        Next
+        Pending.Clear()
         OnForm(Of frmStart)(Sub(f)
                                 Try
                                     act(f)
@@ -65,8 +72,22 @@ Module Helpers
                                 End Try
                             End Sub)
         Failure = Nothing
-        frmStart.Main()
+        RunMain()
         If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    ''' <summary>Runs frmStart.Main; when the program has not ended after a minute, the whole run
+    ''' ends, naming the test.</summary>
+    Sub RunMain()
+        Dim name As String = TestContext.CurrentContext.Test.FullName
+        Using guard As New Threading.Timer(Sub(state)
+                                               Using err As New IO.StreamWriter(Console.OpenStandardError())
+                                                   err.WriteLine("Hung: " & name)
+                                               End Using
+                                               Environment.Exit(2)
+                                           End Sub, Nothing, 60000, Threading.Timeout.Infinite)
+            frmStart.Main()
+        End Using
     End Sub
 
     ''' <summary>Starts the program and opens the Play window from the start window.</summary>

@@ -37,7 +37,7 @@ Public Class TrialTests
                            address = BrowserRecord(record)
                            b.btnClose.PerformClick()
                        End Sub)
-        frmStart.Main()
+        RunMain()
         Assert.That(address, [Is].EqualTo("https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"))
         Assert.That(Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed), [Is].Empty)
     End Sub
