@@ -178,6 +178,11 @@ Module _Functions
         For cell = 0 To number
             SelectAndSetNumberToCell()
         Next
+        ' CheckSolution held the uniqueness checks' grids; it keeps this puzzle's solution, which
+        ' printing reads when it reuses the last puzzle.
+        For i1 = 0 To 80
+            CheckSolution(Int(i1 / 9), i1 Mod 9) = SudokuMatrix(i1)
+        Next
     End Sub
 
     ''' <summary>

@@ -36,11 +36,11 @@ Public Class frmPrint
         Dim s As String
         ' The images are read relative to the current working directory, not the program
         ' folder, and FromFile throws if a file is missing.
-        s = Environment.CurrentDirectory & "\images\1.gif"
+        s = Environment.CurrentDirectory & "/images/1.gif"
         pbMainPage.Image = System.Drawing.Image.FromFile(s)
-        s = Environment.CurrentDirectory & "\images\r.gif"
+        s = Environment.CurrentDirectory & "/images/r.gif"
         pbNumbers.Image = System.Drawing.Image.FromFile(s)
-        s = Environment.CurrentDirectory & "\images\empty.gif"
+        s = Environment.CurrentDirectory & "/images/empty.gif"
         pbSolution.Image = System.Drawing.Image.FromFile(s)
 
     End Sub
@@ -102,16 +102,16 @@ Public Class frmPrint
         Dim s As String
         Select Case cbSudokuPerPage.SelectedIndex
             Case 0
-                s = Environment.CurrentDirectory & "\images\1.gif"
+                s = Environment.CurrentDirectory & "/images/1.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 1
-                s = Environment.CurrentDirectory & "\images\2.gif"
+                s = Environment.CurrentDirectory & "/images/2.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 2
-                s = Environment.CurrentDirectory & "\images\4.gif"
+                s = Environment.CurrentDirectory & "/images/4.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 3
-                s = Environment.CurrentDirectory & "\images\6.gif"
+                s = Environment.CurrentDirectory & "/images/6.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
         End Select
     End Sub
@@ -123,11 +123,11 @@ Public Class frmPrint
 
         If chkPossibleNumbers.Checked = True Then
             Dim s As String
-            s = Environment.CurrentDirectory & "\images\pn.gif"
+            s = Environment.CurrentDirectory & "/images/pn.gif"
             pbNumbers.Image = System.Drawing.Image.FromFile(s)
         Else
             Dim s As String
-            s = Environment.CurrentDirectory & "\images\r.gif"
+            s = Environment.CurrentDirectory & "/images/r.gif"
             pbNumbers.Image = System.Drawing.Image.FromFile(s)
         End If
 
@@ -140,11 +140,11 @@ Public Class frmPrint
 
         If chkIncludeSolution.Checked = True Then
             Dim s As String
-            s = Environment.CurrentDirectory & "\images\result.gif"
+            s = Environment.CurrentDirectory & "/images/result.gif"
             pbSolution.Image = System.Drawing.Image.FromFile(s)
         Else
             Dim s As String
-            s = Environment.CurrentDirectory & "\images\empty.gif"
+            s = Environment.CurrentDirectory & "/images/empty.gif"
             pbSolution.Image = System.Drawing.Image.FromFile(s)
         End If
 

@@ -342,6 +342,9 @@ Public Class frmUser
 		' Save is enabled only when the dialog reports a chosen file.
 		Me.btnSave.Enabled = Selectedfile
 		If Selectedfile Then
+			' The loaded grid is solved as Solution does, so that printing has its solution.
+			Call SetCheckSolutionForUser()
+			Call CheckOtherSolution()
 			For i = 0 To 80
 				If UserSolvingSudokuMatrix(i) <> 0 Then
 					Panel1.Controls(i).ForeColor = Color.Blue

@@ -148,6 +148,21 @@ Module Helpers
         Return If(result = "*", "", result)
     End Function
 
+    ''' <summary>Answers the next dialog of Windows Forms itself (print, page setup) with OK.</summary>
+    Sub OnSystemDialogOK()
+        OnForm(Function(f) f.GetType().Assembly Is GetType(Form).Assembly AndAlso f.GetType().Name <> "MessageBoxForm",
+               Sub(f) FindButton(f, "OK").PerformClick())
+    End Sub
+
+    Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text Then Return CType(c, Button)
+            Dim inner As Button = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
     Sub WriteTrialFile(ByVal firstRun As Date, ByVal left As Integer, ByVal lastRun As Date)
         DeleteTrialFile()
         IO.File.WriteAllLines(FileName, {CStr(firstRun), CStr(left), CStr(lastRun)})

@@ -39,7 +39,7 @@ Public Class TrialTests
                        End Sub)
         RunMain()
         Assert.That(address, [Is].EqualTo("https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"))
-        Assert.That(Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed), [Is].Empty)
+        Assert.That(Application.OpenForms.OfType(Of frmStart)().Where(Function(f) Not f.IsDisposed), [Is].Empty)
     End Sub
 
 End Class

@@ -1,0 +1,92 @@
+Imports System.Drawing.Printing
+Imports System.IO
+
+<TestFixture>
+Public Class PrintTests
+
+    ''' <summary>Starts the program and opens the print window from the start window.</summary>
+    Private Sub PrintWindow(ByVal act As Action(Of frmPrint))
+        DeleteTrialFile()
+        RunProgram(Sub(s)
+                       OnForm(Of frmPrint)(Sub(p)
+                                               Try
+                                                   act(p)
+                                               Finally
+                                                   p.Close()
+                                               End Try
+                                           End Sub)
+                       s.cmdPrint.PerformClick()
+                   End Sub)
+    End Sub
+
+    ''' <summary>Print, answered with OK in the print dialog; returns the sides printed.</summary>
+    Private Function PrintSides(ByVal p As frmPrint) As Integer
+        Dim sides As Integer = 0
+        AddHandler p.DokumentPrint.PrintPage, Sub(s, e) sides += 1
+        OnSystemDialogOK()
+        p.cmdPrint.PerformClick()
+        Return sides
+    End Function
+
+    <Test>
+    Public Sub EachChosenPageIsPrintedWithTheChosenNumberOfPuzzles()
+        PrintWindow(Sub(p)
+                        p.DokumentPrint.PrintController = New PreviewPrintController()
+                        p.cbNumberOfPages.SelectedIndex = 1
+                        For Each perPage As Integer In {1, 2, 4, 6}
+                            p.cbSudokuPerPage.SelectedItem = CStr(perPage)
+                            Assert.That(PrintSides(p), [Is].EqualTo(2), perPage & " a page")
+                            Assert.That(p.NumberOfSudoku - 1, [Is].EqualTo(2 * perPage), perPage & " a page")
+                        Next
+                    End Sub)
+    End Sub
+
+    <Test>
+    Public Sub PreviewPicturesFollowTheChoices()
+        PrintWindow(Sub(p)
+                        p.cbSudokuPerPage.SelectedItem = "4"
+                        p.chkPossibleNumbers.Checked = True
+                        p.chkIncludeSolution.Checked = True
+                        For Each shown As Tuple(Of PictureBox, String) In {Tuple.Create(p.pbMainPage, "4"), Tuple.Create(p.pbNumbers, "pn"), Tuple.Create(p.pbSolution, "result")}
+                            Using expected As Image = Image.FromFile(Path.Combine(Environment.CurrentDirectory, "images", shown.Item2 & ".gif"))
+                                Assert.That(shown.Item1.Image.Size, [Is].EqualTo(expected.Size), shown.Item2)
+                            End Using
+                        Next
+                    End Sub)
+    End Sub
+
+    <Test>
+    Public Sub PlayWindowPuzzlePrintsWithItsOwnSolution()
+        Dim pdfFolder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim since As Date = Date.Now.AddSeconds(-1)
+        Dim expected As String = Nothing
+        Play(Sub(m)
+                 expected = String.Join(",", Enumerable.Range(0, 27).Select(Function(t) String.Join("", SudokuMatrix.Skip(3 * t).Take(3))))
+                 OnForm(Of frmPrint)(Sub(p)
+                                         p.chkIncludeSolution.Checked = True
+                                         ' Mono's print surface places text 1.4 times further from the corner
+                                         ' than lines; these margins bring the solution line onto the page.
+                                         p.DokumentPrint.DefaultPageSettings.Margins = New Margins(0, 0, 50, 400)
+                                         PrintSides(p)
+                                         p.Close()
+                                     End Sub)
+                 m.cmdPrint.PerformClick()
+             End Sub)
+        Dim text As String = ""
+        For i As Integer = 1 To 60
+            Dim printed As FileInfo = New DirectoryInfo(pdfFolder).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= since).FirstOrDefault()
+            If printed IsNot Nothing Then
+                Threading.Thread.Sleep(500)
+                Dim pdftotext As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & printed.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                text = pdftotext.StandardOutput.ReadToEnd()
+                Exit For
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        ' The line runs past the page's right edge on this renderer: what is on the page is checked.
+        Dim printedLine As String = System.Text.RegularExpressions.Regex.Match(text, "Solution for Sudoku #1: ([0-9,]*)").Groups(1).Value
+        Assert.That(printedLine.Length, [Is].GreaterThan(60), text)
+        Assert.That(expected, Does.StartWith(printedLine))
+    End Sub
+
+End Class
