@@ -11,9 +11,10 @@ Module Helpers
         OnForm(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T)))
     End Sub
 
-    ''' <summary>Closes every window when a test waits for one that never opens.</summary>
     Private Failure As ExceptionDispatchInfo
     Private ReadOnly Pending As New List(Of EventHandler)
+
+    ''' <summary>Closes every window when a test waits for one that never opens.</summary>
     Private WithEvents Watchdog As New Timer() With {.Interval = 20000}
 
     Private Sub Watchdog_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watchdog.Tick
@@ -90,34 +91,27 @@ Module Helpers
         End Using
     End Sub
 
-    ''' <summary>Starts the program and opens the Play window from the start window.</summary>
-    Sub Play(ByVal act As Action(Of frmMain))
+    ''' <summary>Starts the program and runs act on the window that a start window button opens.</summary>
+    Sub OpenFromStart(Of T As Form)(ByVal button As Func(Of frmStart, Button), ByVal act As Action(Of T))
         DeleteTrialFile()
         RunProgram(Sub(s)
-                       OnForm(Of frmMain)(Sub(m)
-                                              Try
-                                                  act(m)
-                                              Finally
-                                                  m.Close()
-                                              End Try
-                                          End Sub)
-                       s.cmdPlay.PerformClick()
+                       OnForm(Of T)(Sub(w)
+                                        Try
+                                            act(w)
+                                        Finally
+                                            w.Close()
+                                        End Try
+                                    End Sub)
+                       button(s).PerformClick()
                    End Sub)
     End Sub
 
-    ''' <summary>Starts the program and opens the Create window from the start window.</summary>
+    Sub Play(ByVal act As Action(Of frmMain))
+        OpenFromStart(Function(s) s.cmdPlay, act)
+    End Sub
+
     Sub Create(ByVal act As Action(Of frmUser))
-        DeleteTrialFile()
-        RunProgram(Sub(s)
-                       OnForm(Of frmUser)(Sub(u)
-                                              Try
-                                                  act(u)
-                                              Finally
-                                                  u.Close()
-                                              End Try
-                                          End Sub)
-                       s.cmdCreate.PerformClick()
-                   End Sub)
+        OpenFromStart(Function(s) s.cmdCreate, act)
     End Sub
 
     ''' <summary>A click on a cell, answered on the number pad by the button that pick names.</summary>

@@ -4,19 +4,8 @@ Imports System.IO
 <TestFixture>
 Public Class PrintTests
 
-    ''' <summary>Starts the program and opens the print window from the start window.</summary>
     Private Sub PrintWindow(ByVal act As Action(Of frmPrint))
-        DeleteTrialFile()
-        RunProgram(Sub(s)
-                       OnForm(Of frmPrint)(Sub(p)
-                                               Try
-                                                   act(p)
-                                               Finally
-                                                   p.Close()
-                                               End Try
-                                           End Sub)
-                       s.cmdPrint.PerformClick()
-                   End Sub)
+        OpenFromStart(Function(s) s.cmdPrint, act)
     End Sub
 
     ''' <summary>Print, answered with OK in the print dialog; returns the sides printed.</summary>
@@ -57,7 +46,7 @@ Public Class PrintTests
 
     <Test>
     Public Sub PlayWindowPuzzlePrintsWithItsOwnSolution()
-        Dim pdfFolder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim pdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim since As Date = Date.Now.AddSeconds(-1)
         Dim expected As String = Nothing
         Play(Sub(m)
@@ -74,7 +63,7 @@ Public Class PrintTests
              End Sub)
         Dim text As String = ""
         For i As Integer = 1 To 60
-            Dim printed As FileInfo = New DirectoryInfo(pdfFolder).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= since).FirstOrDefault()
+            Dim printed As FileInfo = If(Directory.Exists(pdfFolder), New DirectoryInfo(pdfFolder).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= since).FirstOrDefault(), Nothing)
             If printed IsNot Nothing Then
                 Threading.Thread.Sleep(500)
                 Dim pdftotext As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & printed.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
