@@ -443,12 +443,14 @@ Partial Public Class frmMain
         Load_Save = "Save"
         Dim LoadSave As New LoadSave
         LoadSave.ShowDialog()
+        LoadSave.Dispose()
     End Sub
 
     Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
         Load_Save = "Load"
         Dim LoadSave As New LoadSave
         LoadSave.ShowDialog()
+        LoadSave.Dispose()
         ' Save stays disabled unless a file was actually loaded.
         If btnSave.Enabled = False Then
             btnSave.Enabled = Selectedfile

@@ -332,6 +332,7 @@ Public Class frmUser
 		Load_Save = "Save"
 		Dim LoadSaveDlg As New LoadSave
 		LoadSaveDlg.ShowDialog()
+		LoadSaveDlg.Dispose()
 	End Sub
 
 	Private Sub btnLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLoad.Click
@@ -339,6 +340,7 @@ Public Class frmUser
 		Load_Save = "Load"
 		Dim LoadSaveDlg As New LoadSave
 		LoadSaveDlg.ShowDialog()
+		LoadSaveDlg.Dispose()
 		' Save is enabled only when the dialog reports a chosen file.
 		Me.btnSave.Enabled = Selectedfile
 		If Selectedfile Then
