@@ -34,13 +34,13 @@ Public Class frmPrint
         'Add any initialization after the InitializeComponent() call
 
         Dim s As String
-        ' The images are read relative to the current working directory, not the program
-        ' folder, and FromFile throws if a file is missing.
-        s = Environment.CurrentDirectory & "/images/1.gif"
+        ' The images are read from the program folder, and FromFile throws if a file is
+        ' missing.
+        s = Application.StartupPath & "/images/1.gif"
         pbMainPage.Image = System.Drawing.Image.FromFile(s)
-        s = Environment.CurrentDirectory & "/images/r.gif"
+        s = Application.StartupPath & "/images/r.gif"
         pbNumbers.Image = System.Drawing.Image.FromFile(s)
-        s = Environment.CurrentDirectory & "/images/empty.gif"
+        s = Application.StartupPath & "/images/empty.gif"
         pbSolution.Image = System.Drawing.Image.FromFile(s)
 
     End Sub
@@ -102,16 +102,16 @@ Public Class frmPrint
         Dim s As String
         Select Case cbSudokuPerPage.SelectedIndex
             Case 0
-                s = Environment.CurrentDirectory & "/images/1.gif"
+                s = Application.StartupPath & "/images/1.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 1
-                s = Environment.CurrentDirectory & "/images/2.gif"
+                s = Application.StartupPath & "/images/2.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 2
-                s = Environment.CurrentDirectory & "/images/4.gif"
+                s = Application.StartupPath & "/images/4.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
             Case 3
-                s = Environment.CurrentDirectory & "/images/6.gif"
+                s = Application.StartupPath & "/images/6.gif"
                 pbMainPage.Image = System.Drawing.Image.FromFile(s)
         End Select
     End Sub
@@ -123,11 +123,11 @@ Public Class frmPrint
 
         If chkPossibleNumbers.Checked = True Then
             Dim s As String
-            s = Environment.CurrentDirectory & "/images/pn.gif"
+            s = Application.StartupPath & "/images/pn.gif"
             pbNumbers.Image = System.Drawing.Image.FromFile(s)
         Else
             Dim s As String
-            s = Environment.CurrentDirectory & "/images/r.gif"
+            s = Application.StartupPath & "/images/r.gif"
             pbNumbers.Image = System.Drawing.Image.FromFile(s)
         End If
 
@@ -140,11 +140,11 @@ Public Class frmPrint
 
         If chkIncludeSolution.Checked = True Then
             Dim s As String
-            s = Environment.CurrentDirectory & "/images/result.gif"
+            s = Application.StartupPath & "/images/result.gif"
             pbSolution.Image = System.Drawing.Image.FromFile(s)
         Else
             Dim s As String
-            s = Environment.CurrentDirectory & "/images/empty.gif"
+            s = Application.StartupPath & "/images/empty.gif"
             pbSolution.Image = System.Drawing.Image.FromFile(s)
         End If
 
@@ -172,8 +172,9 @@ Public Class frmPrint
         ' There is no selection to print, because pages are generated during printing.
         pd.AllowSelection = False
         pd.Document() = DokumentPrint
-        pd.ShowDialog()
-        PrintD(pd.Document)
+        If pd.ShowDialog() = DialogResult.OK Then
+            PrintD(pd.Document)
+        End If
     End Sub
 
     Private Sub PrintD(ByVal doc As System.Drawing.Printing.PrintDocument)

@@ -142,10 +142,10 @@ Module Helpers
         Return If(result = "*", "", result)
     End Function
 
-    ''' <summary>Answers the next dialog of Windows Forms itself (print, page setup) with OK.</summary>
-    Sub OnSystemDialogOK()
+    ''' <summary>Answers the next dialog of Windows Forms itself (print, page setup) with the button named answer.</summary>
+    Sub OnSystemDialog(ByVal answer As String)
         OnForm(Function(f) f.GetType().Assembly Is GetType(Form).Assembly AndAlso f.GetType().Name <> "MessageBoxForm",
-               Sub(f) FindButton(f, "OK").PerformClick())
+               Sub(f) FindButton(f, answer).PerformClick())
     End Sub
 
     Private Function FindButton(ByVal parent As Control, ByVal text As String) As Button

@@ -8,11 +8,11 @@ Public Class PrintTests
         OpenFromStart(Function(s) s.cmdPrint, act)
     End Sub
 
-    ''' <summary>Print, answered with OK in the print dialog; returns the sides printed.</summary>
-    Private Function PrintSides(ByVal p As frmPrint) As Integer
+    ''' <summary>Print, answered in the print dialog (OK unless answer says otherwise); returns the sides printed.</summary>
+    Private Function PrintSides(ByVal p As frmPrint, ByVal Optional answer As String = "OK") As Integer
         Dim sides As Integer = 0
         AddHandler p.DokumentPrint.PrintPage, Sub(s, e) sides += 1
-        OnSystemDialogOK()
+        OnSystemDialog(answer)
         p.cmdPrint.PerformClick()
         Return sides
     End Function
@@ -27,21 +27,29 @@ Public Class PrintTests
                             Assert.That(PrintSides(p), [Is].EqualTo(2), perPage & " a page")
                             Assert.That(p.NumberOfSudoku - 1, [Is].EqualTo(2 * perPage), perPage & " a page")
                         Next
+                        Assert.That(PrintSides(p, "Cancel"), [Is].EqualTo(0), "Cancel in the print dialog")
                     End Sub)
     End Sub
 
     <Test>
     Public Sub PreviewPicturesFollowTheChoices()
-        PrintWindow(Sub(p)
-                        p.cbSudokuPerPage.SelectedItem = "4"
-                        p.chkPossibleNumbers.Checked = True
-                        p.chkIncludeSolution.Checked = True
-                        For Each shown As Tuple(Of PictureBox, String) In {Tuple.Create(p.pbMainPage, "4"), Tuple.Create(p.pbNumbers, "pn"), Tuple.Create(p.pbSolution, "result")}
-                            Using expected As Image = Image.FromFile(Path.Combine(Environment.CurrentDirectory, "images", shown.Item2 & ".gif"))
-                                Assert.That(shown.Item1.Image.Size, [Is].EqualTo(expected.Size), shown.Item2)
-                            End Using
-                        Next
-                    End Sub)
+        ' Started from another folder, as from a shortcut: the pictures are the program folder's.
+        Dim programFolder As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Try
+            PrintWindow(Sub(p)
+                            p.cbSudokuPerPage.SelectedItem = "4"
+                            p.chkPossibleNumbers.Checked = True
+                            p.chkIncludeSolution.Checked = True
+                            For Each shown As Tuple(Of PictureBox, String) In {Tuple.Create(p.pbMainPage, "4"), Tuple.Create(p.pbNumbers, "pn"), Tuple.Create(p.pbSolution, "result")}
+                                Using expected As Image = Image.FromFile(Path.Combine(programFolder, "images", shown.Item2 & ".gif"))
+                                    Assert.That(shown.Item1.Image.Size, [Is].EqualTo(expected.Size), shown.Item2)
+                                End Using
+                            Next
+                        End Sub)
+        Finally
+            Environment.CurrentDirectory = programFolder
+        End Try
     End Sub
 
     <Test>
