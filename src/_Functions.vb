@@ -29,10 +29,10 @@ Module _Functions
         Next
 
         For i1 = 0 To 8
-            NumbersUsed(i1) = 0
-            SegmentNumber(i1) = 0
-            RowsNumber(i1) = 0
-            ColsNumber(i1) = 0
+            NumbersUsed(i1) = 9
+            SegmentNumber(i1) = 9
+            RowsNumber(i1) = 9
+            ColsNumber(i1) = 9
             CurrentCells = 81
             CurrentUsedCells = ""
         Next
@@ -161,6 +161,7 @@ Module _Functions
 
         For i1 = 0 To 80
             UserSudokuMatrix(i1) = SudokuMatrix(i1)
+            UserSolvingSudokuMatrix(i1) = SudokuMatrix(i1)
         Next
         ' Visits all 81 cells once in random order, hiding each one the uniqueness check allows.
         For i1 = 0 To 80
