@@ -26,7 +26,7 @@ Public Class LoadSave
     Public Sub FillFileList()
         Dim MyFiles() As String, i As Integer, FileN As String
         lstFile.Items.Clear()
-        MyFiles = Directory.GetFiles(SavedFilesPath)
+        MyFiles = Directory.GetFiles(SavedFilesPath, "*.psa")
         For i = 0 To MyFiles.Length - 1
             ' The list shows bare file names, without the folder.
             FileN = Path.GetFileName(MyFiles(i))
