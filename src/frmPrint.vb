@@ -361,6 +361,7 @@ Public Class frmPrint
                     NumberOfSudoku = NumberOfSudoku + 1
                     myPen.Dispose()
                     myPen2.Dispose()
+                    SmallNumberFont.Dispose()
 
                 Case 1
                     For i As Integer = 0 To 1
@@ -510,6 +511,7 @@ Public Class frmPrint
                         NumberOfSudoku = NumberOfSudoku + 1
                         myPen.Dispose()
                         myPen2.Dispose()
+                        SmallNumberFont.Dispose()
                     Next
 
                 Case 2
@@ -656,6 +658,7 @@ Public Class frmPrint
                         NumberOfSudoku = NumberOfSudoku + 1
                         myPen.Dispose()
                         myPen2.Dispose()
+                        SmallNumberFont.Dispose()
                     Next
 
                 Case 3
@@ -830,6 +833,7 @@ Public Class frmPrint
                         NumberOfSudoku = NumberOfSudoku + 1
                         myPen.Dispose()
                         myPen2.Dispose()
+                        SmallNumberFont.Dispose()
                     Next
             End Select
 
