@@ -174,31 +174,31 @@ Partial Public Class frmMain
                 Dim g As Graphics = Panel1.Controls(CellIndex - 1).CreateGraphics
                 Dim tmpPossibleNumbers As String = PossibleNumberPerCell(CellIndex - 1)
                 If InStr(tmpPossibleNumbers, "*1*") > 0 Then
-                    g.DrawString("1", Me.Font, New SolidBrush(Color.Blue), 1, 1)
+                    g.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
                 End If
                 If InStr(tmpPossibleNumbers, "*2*") > 0 Then
-                    g.DrawString("2", Me.Font, New SolidBrush(Color.Blue), 11, 1)
+                    g.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
                 End If
                 If InStr(tmpPossibleNumbers, "*3*") > 0 Then
-                    g.DrawString("3", Me.Font, New SolidBrush(Color.Blue), 22, 1)
+                    g.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
                 End If
                 If InStr(tmpPossibleNumbers, "*4*") > 0 Then
-                    g.DrawString("4", Me.Font, New SolidBrush(Color.Blue), 1, 11)
+                    g.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
                 End If
                 If InStr(tmpPossibleNumbers, "*5*") > 0 Then
-                    g.DrawString("5", Me.Font, New SolidBrush(Color.Blue), 11, 11)
+                    g.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
                 End If
                 If InStr(tmpPossibleNumbers, "*6*") > 0 Then
-                    g.DrawString("6", Me.Font, New SolidBrush(Color.Blue), 22, 11)
+                    g.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
                 End If
                 If InStr(tmpPossibleNumbers, "*7*") > 0 Then
-                    g.DrawString("7", Me.Font, New SolidBrush(Color.Blue), 1, 22)
+                    g.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
                 End If
                 If InStr(tmpPossibleNumbers, "*8*") > 0 Then
-                    g.DrawString("8", Me.Font, New SolidBrush(Color.Blue), 11, 22)
+                    g.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
                 End If
                 If InStr(tmpPossibleNumbers, "*9*") > 0 Then
-                    g.DrawString("9", Me.Font, New SolidBrush(Color.Blue), 22, 22)
+                    g.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
                 End If
                 g.Dispose()
             End If
@@ -235,6 +235,7 @@ Partial Public Class frmMain
                 StartPosY = Me.Location.Y + obcmd.Location.Y
                 popup.Location = New Point(StartPosX - 25, StartPosY - 60)
                 popup.ShowDialog()
+                popup.Dispose()
                 obcmd.BackColor = Color.White
 
                 ' SelectedNumber is read after the dialog closes. 1-9 places that digit in blue, 0
@@ -391,31 +392,31 @@ Partial Public Class frmMain
                     Dim g As Graphics = Panel1.Controls(MatrixIndex).CreateGraphics
                     Dim tmpPossibleNumbers As String = PossibleNumberPerCell(MatrixIndex)
                     If InStr(tmpPossibleNumbers, "*1*") > 0 Then
-                        g.DrawString("1", Me.Font, New SolidBrush(Color.Blue), 1, 1)
+                        g.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
                     End If
                     If InStr(tmpPossibleNumbers, "*2*") > 0 Then
-                        g.DrawString("2", Me.Font, New SolidBrush(Color.Blue), 11, 1)
+                        g.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
                     End If
                     If InStr(tmpPossibleNumbers, "*3*") > 0 Then
-                        g.DrawString("3", Me.Font, New SolidBrush(Color.Blue), 22, 1)
+                        g.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
                     End If
                     If InStr(tmpPossibleNumbers, "*4*") > 0 Then
-                        g.DrawString("4", Me.Font, New SolidBrush(Color.Blue), 1, 11)
+                        g.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
                     End If
                     If InStr(tmpPossibleNumbers, "*5*") > 0 Then
-                        g.DrawString("5", Me.Font, New SolidBrush(Color.Blue), 11, 11)
+                        g.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
                     End If
                     If InStr(tmpPossibleNumbers, "*6*") > 0 Then
-                        g.DrawString("6", Me.Font, New SolidBrush(Color.Blue), 22, 11)
+                        g.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
                     End If
                     If InStr(tmpPossibleNumbers, "*7*") > 0 Then
-                        g.DrawString("7", Me.Font, New SolidBrush(Color.Blue), 1, 22)
+                        g.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
                     End If
                     If InStr(tmpPossibleNumbers, "*8*") > 0 Then
-                        g.DrawString("8", Me.Font, New SolidBrush(Color.Blue), 11, 22)
+                        g.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
                     End If
                     If InStr(tmpPossibleNumbers, "*9*") > 0 Then
-                        g.DrawString("9", Me.Font, New SolidBrush(Color.Blue), 22, 22)
+                        g.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
                     End If
                     g.Dispose()
                 End If
@@ -428,6 +429,7 @@ Partial Public Class frmMain
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         Dim popup As New frmPrint(0, cbLevel.SelectedIndex)
         popup.ShowDialog()
+        popup.Dispose()
     End Sub
 
 

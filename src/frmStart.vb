@@ -21,21 +21,25 @@ Public Class frmStart
     Private Sub cmdCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCreate.Click
         Dim user As New frmUser()
         user.ShowDialog()
+        user.Dispose()
     End Sub
 
     Private Sub cmdPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPlay.Click
         Dim main As New frmMain()
         main.ShowDialog()
+        main.Dispose()
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         Dim print_sudoku As New frmPrint(1, 0)
         print_sudoku.ShowDialog()
+        print_sudoku.Dispose()
     End Sub
 
     Private Sub btnAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbout.Click
         Dim aboutForm As New Sudoku.About()
         aboutForm.ShowDialog()
+        aboutForm.Dispose()
     End Sub
 
     Private Sub frmStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -46,6 +50,7 @@ Public Class frmStart
         If Not TrialOK Then
             Dim buyForm As New Buy()
             buyForm.ShowDialog()
+            buyForm.Dispose()
             Me.Close()
         End If
     End Sub
@@ -62,6 +67,7 @@ Public Class frmStart
     Private Sub btnTrialAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrialAbout.Click
         Dim aboutForm As New About()
         aboutForm.ShowDialog()
+        aboutForm.Dispose()
     End Sub
 
 End Class

@@ -91,15 +91,15 @@ Public Class frmUser
 
 				' Each "*n*" token in the candidate string places digit n on a 3×3 mini grid at
 				' offsets 1, 11 and 22 px.
-				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, New SolidBrush(Color.Blue), 1, 1)
-				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, New SolidBrush(Color.Blue), 11, 1)
-				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, New SolidBrush(Color.Blue), 22, 1)
-				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, New SolidBrush(Color.Blue), 1, 11)
-				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, New SolidBrush(Color.Blue), 11, 11)
-				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, New SolidBrush(Color.Blue), 22, 11)
-				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, New SolidBrush(Color.Blue), 1, 22)
-				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, New SolidBrush(Color.Blue), 11, 22)
-				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, New SolidBrush(Color.Blue), 22, 22)
+				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 				G.Dispose()
 			End If
 		End If
@@ -117,15 +117,15 @@ Public Class frmUser
 				Dim G As Graphics = Panel1.Controls(ButtonIndex - 1).CreateGraphics()
 				Dim H As String = PossibleNumberPerCell(ButtonIndex - 1)
 
-				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, New SolidBrush(Color.Blue), 1, 1)
-				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, New SolidBrush(Color.Blue), 11, 1)
-				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, New SolidBrush(Color.Blue), 22, 1)
-				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, New SolidBrush(Color.Blue), 1, 11)
-				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, New SolidBrush(Color.Blue), 11, 11)
-				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, New SolidBrush(Color.Blue), 22, 11)
-				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, New SolidBrush(Color.Blue), 1, 22)
-				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, New SolidBrush(Color.Blue), 11, 22)
-				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, New SolidBrush(Color.Blue), 22, 22)
+				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 				G.Dispose()
 
 			End If
@@ -153,6 +153,7 @@ Public Class frmUser
 			PopUpdlg.Location = New System.Drawing.Point(HPos - 25, VPos - 60)
 
 			PopUpdlg.ShowDialog()
+			PopUpdlg.Dispose()
 
 			' SelectedNumber comes back from the popup. 1 to 9 enters a digit and 0 clears the
 			' cell; any other value leaves the cell unchanged. Only cells with no fixed digit in
@@ -292,15 +293,15 @@ Public Class frmUser
 					Dim G As Graphics = Panel1.Controls(i).CreateGraphics()
 					Dim H As String = PossibleNumberPerCell(i)
 
-					If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, New SolidBrush(Color.Blue), 1, 1)
-					If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, New SolidBrush(Color.Blue), 11, 1)
-					If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, New SolidBrush(Color.Blue), 22, 1)
-					If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, New SolidBrush(Color.Blue), 1, 11)
-					If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, New SolidBrush(Color.Blue), 11, 11)
-					If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, New SolidBrush(Color.Blue), 22, 11)
-					If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, New SolidBrush(Color.Blue), 1, 22)
-					If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, New SolidBrush(Color.Blue), 11, 22)
-					If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, New SolidBrush(Color.Blue), 22, 22)
+					If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+					If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+					If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+					If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+					If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+					If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+					If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+					If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+					If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 
 					G.Dispose()
 				End If
@@ -319,6 +320,7 @@ Public Class frmUser
 			UserSudokuMatrix(i) = 0
 			UserSolvingSudokuMatrix(i) = 0
 		Next
+		Call SetPossibleNumberPerCell()
 		Me.cmdPrint.Enabled = False
 		Me.lblResult.Text = ""
 	End Sub
@@ -326,6 +328,7 @@ Public Class frmUser
 	Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
 		Dim PrintDlg As New frmPrint(0, 0)
 		PrintDlg.ShowDialog()
+		PrintDlg.Dispose()
 	End Sub
 
 	Private Sub tnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
