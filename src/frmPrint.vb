@@ -33,15 +33,11 @@ Public Class frmPrint
 
         'Add any initialization after the InitializeComponent() call
 
-        Dim s As String
         ' The images are read from the program folder, and FromFile throws if a file is
         ' missing.
-        s = Application.StartupPath & "/images/1.gif"
-        pbMainPage.Image = System.Drawing.Image.FromFile(s)
-        s = Application.StartupPath & "/images/r.gif"
-        pbNumbers.Image = System.Drawing.Image.FromFile(s)
-        s = Application.StartupPath & "/images/empty.gif"
-        pbSolution.Image = System.Drawing.Image.FromFile(s)
+        pbMainPage.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/1.gif")
+        pbNumbers.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/r.gif")
+        pbSolution.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/empty.gif")
 
     End Sub
 
@@ -99,20 +95,15 @@ Public Class frmPrint
         ' the index is outside 0 to 3, the box is left empty.
         pbMainPage.Image.Dispose()
         pbMainPage.Image = Nothing
-        Dim s As String
         Select Case cbSudokuPerPage.SelectedIndex
             Case 0
-                s = Application.StartupPath & "/images/1.gif"
-                pbMainPage.Image = System.Drawing.Image.FromFile(s)
+                pbMainPage.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/1.gif")
             Case 1
-                s = Application.StartupPath & "/images/2.gif"
-                pbMainPage.Image = System.Drawing.Image.FromFile(s)
+                pbMainPage.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/2.gif")
             Case 2
-                s = Application.StartupPath & "/images/4.gif"
-                pbMainPage.Image = System.Drawing.Image.FromFile(s)
+                pbMainPage.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/4.gif")
             Case 3
-                s = Application.StartupPath & "/images/6.gif"
-                pbMainPage.Image = System.Drawing.Image.FromFile(s)
+                pbMainPage.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/6.gif")
         End Select
     End Sub
 
@@ -122,13 +113,9 @@ Public Class frmPrint
         pbNumbers.Image = Nothing
 
         If chkPossibleNumbers.Checked = True Then
-            Dim s As String
-            s = Application.StartupPath & "/images/pn.gif"
-            pbNumbers.Image = System.Drawing.Image.FromFile(s)
+            pbNumbers.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/pn.gif")
         Else
-            Dim s As String
-            s = Application.StartupPath & "/images/r.gif"
-            pbNumbers.Image = System.Drawing.Image.FromFile(s)
+            pbNumbers.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/r.gif")
         End If
 
     End Sub
@@ -139,13 +126,9 @@ Public Class frmPrint
         pbSolution.Image = Nothing
 
         If chkIncludeSolution.Checked = True Then
-            Dim s As String
-            s = Application.StartupPath & "/images/result.gif"
-            pbSolution.Image = System.Drawing.Image.FromFile(s)
+            pbSolution.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/result.gif")
         Else
-            Dim s As String
-            s = Application.StartupPath & "/images/empty.gif"
-            pbSolution.Image = System.Drawing.Image.FromFile(s)
+            pbSolution.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/images/empty.gif")
         End If
 
     End Sub
@@ -156,7 +139,7 @@ Public Class frmPrint
 
     Private Sub cmdPageSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetup.Click
         Dim ps As New PageSetupDialog
-        ps.Document() = DokumentPrint
+        ps.Document = DokumentPrint
         ' This setting is stored on DokumentPrint, so pages print in black and white unless it
         ' is changed again.
         ps.Document.DefaultPageSettings.Color = False
@@ -171,17 +154,15 @@ Public Class frmPrint
         Dim pd As PrintDialog = New PrintDialog
         ' There is no selection to print, because pages are generated during printing.
         pd.AllowSelection = False
-        pd.Document() = DokumentPrint
+        pd.Document = DokumentPrint
         If pd.ShowDialog() = DialogResult.OK Then
             PrintD(pd.Document)
         End If
     End Sub
 
     Private Sub PrintD(ByVal doc As System.Drawing.Printing.PrintDocument)
-        Dim Ime As String
         ' The time is added so that each job gets its own name in the print queue.
-        Ime = "Sudoku" & Date.Now.ToLongTimeString()
-        doc.DocumentName = Ime
+        doc.DocumentName = "Sudoku" & Date.Now.ToLongTimeString()
         doc.Print()
     End Sub
 
@@ -230,11 +211,11 @@ Public Class frmPrint
                         ' CheckSolution instead of SudokuMatrix. The same test as above must
                         ' be kept so that the text matches the grid that is drawn.
                         If NumberOfSudoku > 1 Or chkLastSudoku.Checked = False Then
-                            strTekst = strTekst & CType(SudokuMatrix(i), String)
+                            strTekst = strTekst & SudokuMatrix(i)
                         Else
                             ' Int(i / 9) is the row and i Mod 9 the column. For example, i =
                             ' 40 gives row 4, column 4.
-                            strTekst = strTekst & CType(CheckSolution(Int(i / 9), i Mod 9), String)
+                            strTekst = strTekst & CheckSolution(Int(i / 9), i Mod 9)
                         End If
                     Next
 
@@ -257,7 +238,7 @@ Public Class frmPrint
                     ' From here NumberWidth is the cell width, the measured width of "M", and
                     ' no longer the point size. SmallNumberFontSize must be taken before this
                     ' line, or the candidate font would scale with the cell width.
-                    NumberWidth = CType(Int(e.Graphics.MeasureString("M", NumberFont).Width), Integer)
+                    NumberWidth = Int(e.Graphics.MeasureString("M", NumberFont).Width)
                     NumberHeight = NumberFont.Height
 
                     ' This centres the 9-cell grid in the margin box. For example, with a
@@ -337,22 +318,22 @@ Public Class frmPrint
                         End If
                     Next
                     NumberFont.Dispose()
-                    NumberFont = New Font("Verdana", CType(10, Single), FontStyle.Bold)
+                    NumberFont = New Font("Verdana", 10, FontStyle.Bold)
                     RowIndex = k
                     r = l - 30
 
                     ' The heading sits 30 units above the top edge of the grid.
-                    e.Graphics.DrawString("Sudoku #" & CType(NumberOfSudoku, String), NumberFont, Brushes.Black, RowIndex, r)
+                    e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
                     NumberFont.Dispose()
 
                     If chkIncludeSolution.Checked = True Then
-                        NumberFont = New Font("Verdana", CType(6, Single), FontStyle.Bold)
+                        NumberFont = New Font("Verdana", 6, FontStyle.Bold)
                         ' The solution text is drawn at the bottom of the margin box, so it
                         ' falls into the bottom margin and not over the grid.
                         RowIndex = e.MarginBounds.Left
                         r = e.MarginBounds.Bottom
 
-                        e.Graphics.DrawString("Solution for Sudoku #" & CType(NumberOfSudoku, String) & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
                         NumberFont.Dispose()
                     End If
 
@@ -376,9 +357,9 @@ Public Class frmPrint
                                 strTekst = strTekst & ","
                             End If
                             If NumberOfSudoku > 1 Or chkLastSudoku.Checked = False Then
-                                strTekst = strTekst & CType(SudokuMatrix(j), String)
+                                strTekst = strTekst & SudokuMatrix(j)
                             Else
-                                strTekst = strTekst & CType(CheckSolution(Int(j / 9), j Mod 9), String)
+                                strTekst = strTekst & CheckSolution(Int(j / 9), j Mod 9)
                             End If
                         Next
 
@@ -395,7 +376,7 @@ Public Class frmPrint
 
                         SmallNumberFont = New Font("Verdana", SmallNumberFontSize)
 
-                        NumberWidth = CType(Int(e.Graphics.MeasureString("M", NumberFont).Width), Integer)
+                        NumberWidth = Int(e.Graphics.MeasureString("M", NumberFont).Width)
                         NumberHeight = NumberFont.Height
 
                         ' The first puzzle offsets k and l from the margin's top-left corner.
@@ -486,15 +467,15 @@ Public Class frmPrint
                             End If
                         Next
                         NumberFont.Dispose()
-                        NumberFont = New Font("Verdana", CType(10, Single), FontStyle.Bold)
+                        NumberFont = New Font("Verdana", 10, FontStyle.Bold)
                         RowIndex = k
                         r = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & CType(NumberOfSudoku, String), NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
-                            NumberFont = New Font("Verdana", CType(6, Single), FontStyle.Bold)
+                            NumberFont = New Font("Verdana", 6, FontStyle.Bold)
                             RowIndex = e.MarginBounds.Left
                             If i = 0 Then
                                 ' With two solution lines, the first goes 10 units above the
@@ -504,7 +485,7 @@ Public Class frmPrint
                                 r = e.MarginBounds.Bottom
                             End If
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & CType(NumberOfSudoku, String) & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
                             NumberFont.Dispose()
                         End If
 
@@ -529,9 +510,9 @@ Public Class frmPrint
                             End If
 
                             If NumberOfSudoku > 1 Or chkLastSudoku.Checked = False Then
-                                strTekst = strTekst & CType(SudokuMatrix(j), String)
+                                strTekst = strTekst & SudokuMatrix(j)
                             Else
-                                strTekst = strTekst & CType(CheckSolution(Int(j / 9), j Mod 9), String)
+                                strTekst = strTekst & CheckSolution(Int(j / 9), j Mod 9)
                             End If
                         Next
 
@@ -547,7 +528,7 @@ Public Class frmPrint
 
                         SmallNumberFont = New Font("Verdana", SmallNumberFontSize)
 
-                        NumberWidth = CType(Int(e.Graphics.MeasureString("M", NumberFont).Width), Integer)
+                        NumberWidth = Int(e.Graphics.MeasureString("M", NumberFont).Width)
                         NumberHeight = NumberFont.Height
 
                         ' The order is top-left, top-right, bottom-left, bottom-right. Cases 1
@@ -637,21 +618,21 @@ Public Class frmPrint
                             End If
                         Next
                         NumberFont.Dispose()
-                        NumberFont = New Font("Verdana", CType(10, Single), FontStyle.Bold)
+                        NumberFont = New Font("Verdana", 10, FontStyle.Bold)
                         RowIndex = k
                         r = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & CType(NumberOfSudoku, String), NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
-                            NumberFont = New Font("Verdana", CType(6, Single), FontStyle.Bold)
+                            NumberFont = New Font("Verdana", 6, FontStyle.Bold)
                             RowIndex = e.MarginBounds.Left
                             ' The four solution lines stack upward 10 apart. Puzzle 0 goes at
                             ' the bottom minus 30 and puzzle 3 at the bottom.
                             r = e.MarginBounds.Bottom - (10 * (3 - i))
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & CType(NumberOfSudoku, String) & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
                             NumberFont.Dispose()
                         End If
 
@@ -675,9 +656,9 @@ Public Class frmPrint
                                 strTekst = strTekst & ","
                             End If
                             If NumberOfSudoku > 1 Or chkLastSudoku.Checked = False Then
-                                strTekst = strTekst & CType(SudokuMatrix(j), String)
+                                strTekst = strTekst & SudokuMatrix(j)
                             Else
-                                strTekst = strTekst & CType(CheckSolution(Int(j / 9), j Mod 9), String)
+                                strTekst = strTekst & CheckSolution(Int(j / 9), j Mod 9)
                             End If
                         Next
 
@@ -694,7 +675,7 @@ Public Class frmPrint
 
                         SmallNumberFont = New Font("Verdana", SmallNumberFontSize)
 
-                        NumberWidth = CType(Int(e.Graphics.MeasureString("M", NumberFont).Width), Integer)
+                        NumberWidth = Int(e.Graphics.MeasureString("M", NumberFont).Width)
                         NumberHeight = NumberFont.Height
 
                         ' Landscape uses 3 columns by 2 rows, centred at 1/6, 3/6 and 5/6 of
@@ -812,21 +793,21 @@ Public Class frmPrint
                             End If
                         Next
                         NumberFont.Dispose()
-                        NumberFont = New Font("Verdana", CType(10, Single), FontStyle.Bold)
+                        NumberFont = New Font("Verdana", 10, FontStyle.Bold)
                         RowIndex = k
                         r = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & CType(NumberOfSudoku, String), NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
-                            NumberFont = New Font("Verdana", CType(6, Single), FontStyle.Bold)
+                            NumberFont = New Font("Verdana", 6, FontStyle.Bold)
                             RowIndex = e.MarginBounds.Left
                             ' The six solution lines stack upward 10 apart, from the bottom
                             ' minus 50 for puzzle 0 down to the bottom for puzzle 5.
                             r = e.MarginBounds.Bottom - (10 * (5 - i))
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & CType(NumberOfSudoku, String) & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
                             NumberFont.Dispose()
                         End If
 
@@ -861,9 +842,7 @@ Public Class frmPrint
         InitializeMainMatrix()
         SetCells()
         SetMainMatrixRelations()
-        Dim i As Integer
-        i = cbLevel.SelectedIndex
-        SetSudokuMatrix(i)
+        SetSudokuMatrix(cbLevel.SelectedIndex)
     End Sub
 
 End Class
