@@ -58,7 +58,7 @@ Public Class frmPrint
             cbLevel.Enabled = False
 
         Else
-            Dim sc As Boolean
+            Dim hasNumber As Boolean
 
             ' Reuse is offered only when the user's board exists and has at least one nonzero
             ' cell among all 81. An all-zero board counts as empty.
@@ -67,12 +67,12 @@ Public Class frmPrint
             Else
                 For i As Integer = 0 To 80
                     If UserSudokuMatrix(i) > 0 Then
-                        sc = True
+                        hasNumber = True
                         Exit For
                     End If
                 Next
 
-                If sc = True Then
+                If hasNumber = True Then
                     chkLastSudoku.Enabled = True
                 Else
                     chkLastSudoku.Enabled = False
@@ -170,9 +170,9 @@ Public Class frmPrint
         ' k and l start at the margin's top-left corner. Only the single layout and the first
         ' of two add offsets to them; the other layouts overwrite them.
         Dim k As Integer = e.MarginBounds.Left 'X coordinates
-        Dim RowIndex As Integer = 0
+        Dim TextX As Integer = 0
 
-        Dim r As Integer
+        Dim TextY As Integer
 
         Dim Row, Column As Integer
         Dim NumberHeight, NumberWidth, SmallNumberFontSize As Integer
@@ -250,13 +250,13 @@ Public Class frmPrint
                     For Row = 0 To 8
                         For Column = 0 To 8
                             If UserSudokuMatrix(Row * 9 + Column) <> 0 Then
-                                RowIndex = k + Column * NumberWidth
-                                r = l + Row * NumberHeight
+                                TextX = k + Column * NumberWidth
+                                TextY = l + Row * NumberHeight
 
                                 ' Cells with a nonzero value in UserSudokuMatrix get the
                                 ' full-size black digit. Only zero cells get candidates, so
                                 ' givens and candidates never overlap.
-                                e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, RowIndex, r)
+                                e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, TextX, TextY)
                             Else
                                 If chkPossibleNumbers.Checked Then
                                     SNumberX = k + 3
@@ -319,21 +319,21 @@ Public Class frmPrint
                     Next
                     NumberFont.Dispose()
                     NumberFont = New Font("Verdana", 10, FontStyle.Bold)
-                    RowIndex = k
-                    r = l - 30
+                    TextX = k
+                    TextY = l - 30
 
                     ' The heading sits 30 units above the top edge of the grid.
-                    e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
+                    e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, TextX, TextY)
                     NumberFont.Dispose()
 
                     If chkIncludeSolution.Checked = True Then
                         NumberFont = New Font("Verdana", 6, FontStyle.Bold)
                         ' The solution text is drawn at the bottom of the margin box, so it
                         ' falls into the bottom margin and not over the grid.
-                        RowIndex = e.MarginBounds.Left
-                        r = e.MarginBounds.Bottom
+                        TextX = e.MarginBounds.Left
+                        TextY = e.MarginBounds.Bottom
 
-                        e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, TextX, TextY)
                         NumberFont.Dispose()
                     End If
 
@@ -409,10 +409,10 @@ Public Class frmPrint
                         For Row = 0 To 8
                             For Column = 0 To 8
                                 If UserSudokuMatrix(Row * 9 + Column) <> 0 Then
-                                    RowIndex = k + Column * NumberWidth
-                                    r = l + Row * NumberHeight
+                                    TextX = k + Column * NumberWidth
+                                    TextY = l + Row * NumberHeight
 
-                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, RowIndex, r)
+                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, TextX, TextY)
                                 Else
                                     If chkPossibleNumbers.Checked Then
                                         SNumberX = k + 3
@@ -468,24 +468,24 @@ Public Class frmPrint
                         Next
                         NumberFont.Dispose()
                         NumberFont = New Font("Verdana", 10, FontStyle.Bold)
-                        RowIndex = k
-                        r = l - 30
+                        TextX = k
+                        TextY = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, TextX, TextY)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
                             NumberFont = New Font("Verdana", 6, FontStyle.Bold)
-                            RowIndex = e.MarginBounds.Left
+                            TextX = e.MarginBounds.Left
                             If i = 0 Then
                                 ' With two solution lines, the first goes 10 units above the
                                 ' margin bottom and the second at the bottom.
-                                r = e.MarginBounds.Bottom - 10
+                                TextY = e.MarginBounds.Bottom - 10
                             Else
-                                r = e.MarginBounds.Bottom
+                                TextY = e.MarginBounds.Bottom
                             End If
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, TextX, TextY)
                             NumberFont.Dispose()
                         End If
 
@@ -560,10 +560,10 @@ Public Class frmPrint
                         For Row = 0 To 8
                             For Column = 0 To 8
                                 If UserSudokuMatrix(Row * 9 + Column) <> 0 Then
-                                    RowIndex = k + Column * NumberWidth
-                                    r = l + Row * NumberHeight
+                                    TextX = k + Column * NumberWidth
+                                    TextY = l + Row * NumberHeight
 
-                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, RowIndex, r)
+                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, TextX, TextY)
                                 Else
                                     If chkPossibleNumbers.Checked Then
                                         SNumberX = k + 3
@@ -619,20 +619,20 @@ Public Class frmPrint
                         Next
                         NumberFont.Dispose()
                         NumberFont = New Font("Verdana", 10, FontStyle.Bold)
-                        RowIndex = k
-                        r = l - 30
+                        TextX = k
+                        TextY = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, TextX, TextY)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
                             NumberFont = New Font("Verdana", 6, FontStyle.Bold)
-                            RowIndex = e.MarginBounds.Left
+                            TextX = e.MarginBounds.Left
                             ' The four solution lines stack upward 10 apart. Puzzle 0 goes at
                             ' the bottom minus 30 and puzzle 3 at the bottom.
-                            r = e.MarginBounds.Bottom - (10 * (3 - i))
+                            TextY = e.MarginBounds.Bottom - (10 * (3 - i))
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, TextX, TextY)
                             NumberFont.Dispose()
                         End If
 
@@ -735,10 +735,10 @@ Public Class frmPrint
                         For Row = 0 To 8
                             For Column = 0 To 8
                                 If UserSudokuMatrix(Row * 9 + Column) <> 0 Then
-                                    RowIndex = k + Column * NumberWidth
-                                    r = l + Row * NumberHeight
+                                    TextX = k + Column * NumberWidth
+                                    TextY = l + Row * NumberHeight
 
-                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, RowIndex, r)
+                                    e.Graphics.DrawString(UserSudokuMatrix(Row * 9 + Column), NumberFont, Brushes.Black, TextX, TextY)
                                 Else
                                     If chkPossibleNumbers.Checked Then
                                         SNumberX = k + 3
@@ -794,20 +794,20 @@ Public Class frmPrint
                         Next
                         NumberFont.Dispose()
                         NumberFont = New Font("Verdana", 10, FontStyle.Bold)
-                        RowIndex = k
-                        r = l - 30
+                        TextX = k
+                        TextY = l - 30
 
-                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, RowIndex, r)
+                        e.Graphics.DrawString("Sudoku #" & NumberOfSudoku, NumberFont, Brushes.Black, TextX, TextY)
                         NumberFont.Dispose()
 
                         If chkIncludeSolution.Checked = True Then
                             NumberFont = New Font("Verdana", 6, FontStyle.Bold)
-                            RowIndex = e.MarginBounds.Left
+                            TextX = e.MarginBounds.Left
                             ' The six solution lines stack upward 10 apart, from the bottom
                             ' minus 50 for puzzle 0 down to the bottom for puzzle 5.
-                            r = e.MarginBounds.Bottom - (10 * (5 - i))
+                            TextY = e.MarginBounds.Bottom - (10 * (5 - i))
 
-                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, RowIndex, r)
+                            e.Graphics.DrawString("Solution for Sudoku #" & NumberOfSudoku & ": " & strTekst, NumberFont, Brushes.Black, TextX, TextY)
                             NumberFont.Dispose()
                         End If
 
