@@ -100,25 +100,24 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub SetForm()
-        Dim y, x As Integer
-        Dim PosX, PosY, PosOlfX, PosOlfY As Integer
+        Dim Column, Row As Integer
+        Dim GapX, GapY, CellX, CellY As Integer
         Dim CellIndex As Integer
 
         For CellIndex = 0 To 80
-            ' y counts columns and x counts rows. Extra 2 pixels are added before columns 3 and 6,
-            ' and PosX is reset at the end of each row. PosY is recomputed per cell: rows 3-5 get
-            ' 2 pixels and rows 6-8 get 4. Example: cell 40 (row 4, column 4) lands at 3 + 4*35 +
-            ' 2 = 145 on both axes.
-            If y Mod 9 = 3 Or y Mod 9 = 6 Then PosX += 2
-            If x Mod 9 > 2 And x Mod 9 < 6 Then PosY += 2 Else If x Mod 9 > 5 Then PosY += 4
-            PosOlfX = 3 + y * 35 + PosX
-            PosOlfY = 3 + x * 35 + PosY
+            ' Extra 2 pixels are added before columns 3 and 6, and GapX is reset at the end of
+            ' each row. GapY is recomputed per cell: rows 3-5 get 2 pixels and rows 6-8 get 4.
+            ' Example: cell 40 (row 4, column 4) lands at 3 + 4*35 + 2 = 145 on both axes.
+            If Column Mod 9 = 3 Or Column Mod 9 = 6 Then GapX += 2
+            If Row Mod 9 > 2 And Row Mod 9 < 6 Then GapY += 2 Else If Row Mod 9 > 5 Then GapY += 4
+            CellX = 3 + Column * 35 + GapX
+            CellY = 3 + Row * 35 + GapY
 
             cmd = New Button
             cmd.BackColor = Color.SeaShell
             cmd.FlatStyle = FlatStyle.Flat
             cmd.Name = "cmd" & (CellIndex + 1)
-            cmd.Location = New System.Drawing.Point(PosOlfX, PosOlfY)
+            cmd.Location = New System.Drawing.Point(CellX, CellY)
             cmd.Size = New System.Drawing.Size(35, 35)
             cmd.TabStop = True
             cmd.TabIndex = CellIndex + 1
@@ -127,12 +126,12 @@ Partial Public Class frmMain
             AddHandler cmd.MouseLeave, AddressOf cmd_MouseLeave
             AddHandler cmd.MouseMove, AddressOf cmd_MouseMove
             AddHandler cmd.MouseDown, AddressOf cmd_MouseDown
-            y += 1
-            PosY = 0
-            If y = 9 Then
-                y = 0
-                PosX = 0
-                x += 1
+            Column += 1
+            GapY = 0
+            If Column = 9 Then
+                Column = 0
+                GapX = 0
+                Row += 1
             End If
             ' Buttons are added in cell order, so Panel1.Controls(i) is cell i (0-based)
             ' everywhere else. The button named "cmd" & (i + 1) is the same cell, which is why the

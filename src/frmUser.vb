@@ -29,20 +29,20 @@ Public Class frmUser
 	''' Extra pixels after every third row and column draw the 3×3 box borders.
 	''' </summary>
 	Private Sub SetForm()
-		Dim i, j, Vstep, HStep, HPos, VPos, k As Integer
+		Dim i, j, HStep, VStep, HPos, VPos, k As Integer
 
 		For k = 0 To 80
 			' The column gap grows by 2 at columns 3 and 6, giving 0, 2 or 4 px. For example, cell
 			' 40 (column 4, row 4) gets HPos = 3 + 4*35 + 2 = 145.
-			If i Mod 9 = 3 Or i Mod 9 = 6 Then Vstep = Vstep + 2
+			If i Mod 9 = 3 Or i Mod 9 = 6 Then HStep = HStep + 2
 			If j Mod 9 > 2 And j Mod 9 < 6 Then
-				HStep = HStep + 2
+				VStep = VStep + 2
 			ElseIf j Mod 9 > 5 Then
-				HStep = HStep + 4
+				VStep = VStep + 4
 			End If
 
-			HPos = 3 + i * 35 + Vstep
-			VPos = 3 + j * 35 + HStep
+			HPos = 3 + i * 35 + HStep
+			VPos = 3 + j * 35 + VStep
 
 			Me.cmd = New System.Windows.Forms.Button
 			Me.cmd.BackColor = System.Drawing.Color.SeaShell
@@ -60,12 +60,12 @@ Public Class frmUser
 			AddHandler Me.cmd.MouseDown, AddressOf cmd_MouseDown
 
 			i = i + 1
-			' HStep is reset every cell and recomputed from the row alone. Row 8 gets 4 px, so the
+			' VStep is reset every cell and recomputed from the row alone. Row 8 gets 4 px, so the
 			' last cell ends at 3 + 8*35 + 4 + 35 = 322, inside the 325 px panel.
-			HStep = 0
+			VStep = 0
 			If i = 9 Then
 				i = 0
-				Vstep = 0
+				HStep = 0
 				j = j + 1
 			End If
 			Panel1.Controls.Add(Me.cmd)
