@@ -9,10 +9,10 @@ Public Class Buy
     End Sub
 
     Private Sub btnBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuy.Click
-        Dim aa As Object
-        aa = regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
-        If aa = "" Then aa = "https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"
-        Process.Start("xdg-open", aa)
+        Dim url As Object
+        url = regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
+        If url = "" Then url = "https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"
+        Process.Start("xdg-open", url)
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

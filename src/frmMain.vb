@@ -426,9 +426,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
-        Dim popup As New frmPrint(0, cbLevel.SelectedIndex)
-        popup.ShowDialog()
-        popup.Dispose()
+        Dim printForm As New frmPrint(0, cbLevel.SelectedIndex)
+        printForm.ShowDialog()
+        printForm.Dispose()
     End Sub
 
 

@@ -56,12 +56,12 @@ Public Class frmStart
     End Sub
 
     Private Sub btnTrialBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrialBuy.Click
-        Dim aa As Object
+        Dim url As Object
         ' The last argument is the version part of the registry key path.
-        aa = regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
+        url = regGetBuyURL("Drarilin-Software-Manufaktur", "Print Sudoku", "0")
         ' An empty or Nothing result means no stored page, so the default one is used.
-        If aa = "" Then aa = "https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"
-        Process.Start("xdg-open", aa)
+        If url = "" Then url = "https://www.regnow.com/softsell/nph-softsell.cgi?item=ITEM_ID"
+        Process.Start("xdg-open", url)
     End Sub
 
     Private Sub btnTrialAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrialAbout.Click

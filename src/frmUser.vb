@@ -77,9 +77,9 @@ Public Class frmUser
 
 	Private Sub cmd_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmd.MouseMove
 		Dim ButtonIndex As Integer
-		Dim Buttons As System.Windows.Forms.Button
-		Buttons = CType(sender, Button)
-		ButtonIndex = CInt(Replace(Buttons.Name, "cmd", ""))
+		Dim CellButton As System.Windows.Forms.Button
+		CellButton = CType(sender, Button)
+		ButtonIndex = CInt(Replace(CellButton.Name, "cmd", ""))
 
 		If Me.chkShow.Checked Then
 			' Candidates are drawn only on empty cells. They go straight onto the button surface,
@@ -87,19 +87,19 @@ Public Class frmUser
 			If UserSolvingSudokuMatrix(ButtonIndex - 1) = 0 Then
 
 				Dim G As Graphics = Panel1.Controls(ButtonIndex - 1).CreateGraphics()
-				Dim H As String = PossibleNumberPerCell(ButtonIndex - 1)
+				Dim PossibleNumbers As String = PossibleNumberPerCell(ButtonIndex - 1)
 
 				' Each "*n*" token in the candidate string places digit n on a 3×3 mini grid at
 				' offsets 1, 11 and 22 px.
-				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
-				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
-				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
-				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
-				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
-				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
-				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
-				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
-				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
+				If InStr(PossibleNumbers, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+				If InStr(PossibleNumbers, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+				If InStr(PossibleNumbers, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+				If InStr(PossibleNumbers, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+				If InStr(PossibleNumbers, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+				If InStr(PossibleNumbers, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+				If InStr(PossibleNumbers, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+				If InStr(PossibleNumbers, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+				If InStr(PossibleNumbers, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 				G.Dispose()
 			End If
 		End If
@@ -107,25 +107,25 @@ Public Class frmUser
 
 	Private Sub cmd_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmd.MouseLeave
 		Dim ButtonIndex As Integer
-		Dim Buttons As System.Windows.Forms.Button
-		Buttons = CType(sender, Button)
+		Dim CellButton As System.Windows.Forms.Button
+		CellButton = CType(sender, Button)
 
-		ButtonIndex = CInt(Replace(Buttons.Name, "cmd", ""))
+		ButtonIndex = CInt(Replace(CellButton.Name, "cmd", ""))
 		If Me.chkShow.Checked Then
 			If UserSolvingSudokuMatrix(ButtonIndex - 1) = 0 Then
 
 				Dim G As Graphics = Panel1.Controls(ButtonIndex - 1).CreateGraphics()
-				Dim H As String = PossibleNumberPerCell(ButtonIndex - 1)
+				Dim PossibleNumbers As String = PossibleNumberPerCell(ButtonIndex - 1)
 
-				If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
-				If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
-				If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
-				If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
-				If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
-				If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
-				If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
-				If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
-				If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
+				If InStr(PossibleNumbers, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+				If InStr(PossibleNumbers, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+				If InStr(PossibleNumbers, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+				If InStr(PossibleNumbers, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+				If InStr(PossibleNumbers, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+				If InStr(PossibleNumbers, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+				If InStr(PossibleNumbers, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+				If InStr(PossibleNumbers, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+				If InStr(PossibleNumbers, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 				G.Dispose()
 
 			End If
@@ -136,19 +136,19 @@ Public Class frmUser
 	End Sub
 
 	Private Sub cmd_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmd.MouseDown
-		Dim ButtonIndex, NumberIndex As Integer
-		Dim Buttons As System.Windows.Forms.Button
+		Dim ButtonIndex, Digit As Integer
+		Dim CellButton As System.Windows.Forms.Button
 		If UserSudokuMatrix Is Nothing = False Then
-			Buttons = CType(sender, Button)
-			ButtonIndex = CInt(Replace(Buttons.Name, "cmd", ""))
+			CellButton = CType(sender, Button)
+			ButtonIndex = CInt(Replace(CellButton.Name, "cmd", ""))
 
 			Dim PopUpdlg As New PopUp
 			Dim HPos, VPos As Integer
 
 			PopUpdlg.Size = New System.Drawing.Size(107, 123)
 
-			HPos = MyBase.Location.X + Buttons.Location.X
-			VPos = MyBase.Location.Y + Buttons.Location.Y
+			HPos = MyBase.Location.X + CellButton.Location.X
+			VPos = MyBase.Location.Y + CellButton.Location.Y
 
 			PopUpdlg.Location = New System.Drawing.Point(HPos - 25, VPos - 60)
 
@@ -163,15 +163,15 @@ Public Class frmUser
 					' A mouse entry goes only into UserSolvingSudokuMatrix, so the cell stays
 					' editable.
 					If UserSudokuMatrix(ButtonIndex - 1) = 0 Then
-						NumberIndex = SelectedNumber
-						Buttons.ForeColor = Color.Blue
-						Buttons.Text = CStr(NumberIndex)
-						UserSolvingSudokuMatrix(ButtonIndex - 1) = NumberIndex
+						Digit = SelectedNumber
+						CellButton.ForeColor = Color.Blue
+						CellButton.Text = CStr(Digit)
+						UserSolvingSudokuMatrix(ButtonIndex - 1) = Digit
 						Call SetPossibleNumberPerCell()
 					End If
 				Case 0
 					If UserSudokuMatrix(ButtonIndex - 1) = 0 Then
-						Buttons.Text = ""
+						CellButton.Text = ""
 						UserSolvingSudokuMatrix(ButtonIndex - 1) = 0
 						Call SetPossibleNumberPerCell()
 						Panel1.Controls(ButtonIndex - 1).ForeColor = Color.Black
@@ -188,27 +188,27 @@ Public Class frmUser
 
 	Private Sub cmd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmd.KeyPress
 		Dim ButtonIndex As Integer
-		Dim Buttons As System.Windows.Forms.Button
-		Dim NumberIndex As Integer
-		Buttons = CType(sender, Button)
-		ButtonIndex = CInt(Replace(Buttons.Name, "cmd", ""))
+		Dim CellButton As System.Windows.Forms.Button
+		Dim Digit As Integer
+		CellButton = CType(sender, Button)
+		ButtonIndex = CInt(Replace(CellButton.Name, "cmd", ""))
 
 		Select Case e.KeyChar
 			Case "1"c To "9"c
 				If UserSudokuMatrix(ButtonIndex - 1) = 0 Then
 					' Turns the typed character into its digit, for example "7"c into 7.
-					NumberIndex = CInt(CStr(Chr(AscW(e.KeyChar))))
-					Buttons.ForeColor = Color.Blue
-					Buttons.Text = CStr(NumberIndex)
-					UserSolvingSudokuMatrix(ButtonIndex - 1) = NumberIndex
+					Digit = CInt(CStr(Chr(AscW(e.KeyChar))))
+					CellButton.ForeColor = Color.Blue
+					CellButton.Text = CStr(Digit)
+					UserSolvingSudokuMatrix(ButtonIndex - 1) = Digit
 					' A typed digit is also written to UserSudokuMatrix, so the mouse can no
 					' longer change that cell. Backspace below clears both arrays.
-					UserSudokuMatrix(ButtonIndex - 1) = NumberIndex
+					UserSudokuMatrix(ButtonIndex - 1) = Digit
 					Call SetPossibleNumberPerCell()
 				End If
 			Case Chr(8)
 				UserSudokuMatrix(ButtonIndex - 1) = 0
-				Buttons.Text = ""
+				CellButton.Text = ""
 				UserSolvingSudokuMatrix(ButtonIndex - 1) = 0
 				Call SetPossibleNumberPerCell()
 				Panel1.Controls(ButtonIndex - 1).ForeColor = Color.Black
@@ -291,17 +291,17 @@ Public Class frmUser
 				If UserSolvingSudokuMatrix(i) = 0 Then
 
 					Dim G As Graphics = Panel1.Controls(i).CreateGraphics()
-					Dim H As String = PossibleNumberPerCell(i)
+					Dim PossibleNumbers As String = PossibleNumberPerCell(i)
 
-					If InStr(H, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
-					If InStr(H, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
-					If InStr(H, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
-					If InStr(H, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
-					If InStr(H, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
-					If InStr(H, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
-					If InStr(H, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
-					If InStr(H, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
-					If InStr(H, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
+					If InStr(PossibleNumbers, "*1*") > 0 Then G.DrawString("1", Me.Font, Brushes.Blue, 1, 1)
+					If InStr(PossibleNumbers, "*2*") > 0 Then G.DrawString("2", Me.Font, Brushes.Blue, 11, 1)
+					If InStr(PossibleNumbers, "*3*") > 0 Then G.DrawString("3", Me.Font, Brushes.Blue, 22, 1)
+					If InStr(PossibleNumbers, "*4*") > 0 Then G.DrawString("4", Me.Font, Brushes.Blue, 1, 11)
+					If InStr(PossibleNumbers, "*5*") > 0 Then G.DrawString("5", Me.Font, Brushes.Blue, 11, 11)
+					If InStr(PossibleNumbers, "*6*") > 0 Then G.DrawString("6", Me.Font, Brushes.Blue, 22, 11)
+					If InStr(PossibleNumbers, "*7*") > 0 Then G.DrawString("7", Me.Font, Brushes.Blue, 1, 22)
+					If InStr(PossibleNumbers, "*8*") > 0 Then G.DrawString("8", Me.Font, Brushes.Blue, 11, 22)
+					If InStr(PossibleNumbers, "*9*") > 0 Then G.DrawString("9", Me.Font, Brushes.Blue, 22, 22)
 
 					G.Dispose()
 				End If
@@ -331,7 +331,7 @@ Public Class frmUser
 		PrintDlg.Dispose()
 	End Sub
 
-	Private Sub tnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+	Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 		Load_Save = "Save"
 		Dim LoadSaveDlg As New LoadSave
 		LoadSaveDlg.ShowDialog()
