@@ -42,9 +42,9 @@ Public Class LoadSave
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim FileN As String
-        Dim str1 As String
-        Dim str2 As String
-        Dim msg As Integer
+        Dim GivensLine As String
+        Dim EntriesLine As String
+        Dim msg As MsgBoxResult
 
         If txtFileName.Text = "" Then
             If Load_Save = "Load" Then
@@ -58,44 +58,42 @@ Public Class LoadSave
 
             If Load_Save = "Load" Then
                 Dim reader As New StreamReader(FileN)
-                str1 = reader.ReadLine
-                str2 = reader.ReadLine
+                GivensLine = reader.ReadLine
+                EntriesLine = reader.ReadLine
                 reader.Close()
 
                 Dim i As Integer
                 i = 0
                 ' Line one fills UserSudokuMatrix and line two UserSolvingSudokuMatrix, one
                 ' character per cell, in the order the save branch writes them.
-                Do While str1 <> ""
-                    UserSudokuMatrix(i) = Microsoft.VisualBasic.Left(str1, 1)
-                    UserSolvingSudokuMatrix(i) = Microsoft.VisualBasic.Left(str2, 1)
+                Do While GivensLine <> ""
+                    UserSudokuMatrix(i) = Microsoft.VisualBasic.Left(GivensLine, 1)
+                    UserSolvingSudokuMatrix(i) = Microsoft.VisualBasic.Left(EntriesLine, 1)
                     ' Each pass drops the first character, keeping the rightmost 81-(i+1); on an
                     ' 81-character line, i=0 keeps 80, and the loop ends after 81 cells.
-                    str1 = Microsoft.VisualBasic.Right(str1, 81 - (i + 1))
-                    str2 = Microsoft.VisualBasic.Right(str2, 81 - (i + 1))
+                    GivensLine = Microsoft.VisualBasic.Right(GivensLine, 81 - (i + 1))
+                    EntriesLine = Microsoft.VisualBasic.Right(EntriesLine, 81 - (i + 1))
                     i = i + 1
                 Loop
             Else
                 Dim i As Integer
                 For i = 0 To 80
-                    str1 = str1 & UserSudokuMatrix(i)
-                    str2 = str2 & UserSolvingSudokuMatrix(i)
+                    GivensLine = GivensLine & UserSudokuMatrix(i)
+                    EntriesLine = EntriesLine & UserSolvingSudokuMatrix(i)
                 Next
 
                 If File.Exists(FileN) = True Then
-                    ' Style 1 shows OK and Cancel; 1 is returned for OK, and only then is the file
-                    ' replaced.
-                    msg = MsgBox("File already exist. Overwrite?", 1)
-                    If msg = 1 Then
+                    msg = MsgBox("File already exist. Overwrite?", MsgBoxStyle.OKCancel)
+                    If msg = MsgBoxResult.Ok Then
                         Dim writer As New StreamWriter(FileN)
-                        writer.WriteLine(str1)
-                        writer.WriteLine(str2)
+                        writer.WriteLine(GivensLine)
+                        writer.WriteLine(EntriesLine)
                         writer.Close()
                     End If
                 Else
                     Dim writer As New StreamWriter(FileN)
-                    writer.WriteLine(str1)
-                    writer.WriteLine(str2)
+                    writer.WriteLine(GivensLine)
+                    writer.WriteLine(EntriesLine)
                     writer.Close()
                 End If
 

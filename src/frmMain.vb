@@ -272,17 +272,16 @@ Partial Public Class frmMain
         MatrixIndex = Replace(obcmd.Name, "cmd", "")
 
         Select Case e.KeyChar
-            ' Strings are compared by character, so only the digits "1" to "9" match. Chr(8) is
-            ' Backspace.
+            ' Strings are compared by character, so only the digits "1" to "9" match.
             Case "1" To "9"
                 If UserSudokuMatrix(MatrixIndex - 1) = 0 Then
-                    tmpUserInput = CInt(CStr(Chr(AscW(e.KeyChar))))
+                    tmpUserInput = CInt(CStr(e.KeyChar))
                     obcmd.ForeColor = Color.Blue
                     obcmd.Text = tmpUserInput
                     UserSolvingSudokuMatrix(MatrixIndex - 1) = tmpUserInput
                     SetPossibleNumberPerCell()
                 End If
-            Case Chr(8)
+            Case ControlChars.Back
                 If UserSudokuMatrix(MatrixIndex - 1) = 0 Then
                     obcmd.Text = ""
                     UserSolvingSudokuMatrix(MatrixIndex - 1) = 0

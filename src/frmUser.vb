@@ -197,7 +197,7 @@ Public Class frmUser
 			Case "1"c To "9"c
 				If UserSudokuMatrix(ButtonIndex - 1) = 0 Then
 					' Turns the typed character into its digit, for example "7"c into 7.
-					Digit = CInt(CStr(Chr(AscW(e.KeyChar))))
+					Digit = CInt(CStr(e.KeyChar))
 					CellButton.ForeColor = Color.Blue
 					CellButton.Text = CStr(Digit)
 					UserSolvingSudokuMatrix(ButtonIndex - 1) = Digit
@@ -206,7 +206,7 @@ Public Class frmUser
 					UserSudokuMatrix(ButtonIndex - 1) = Digit
 					Call SetPossibleNumberPerCell()
 				End If
-			Case Chr(8)
+			Case ControlChars.Back
 				UserSudokuMatrix(ButtonIndex - 1) = 0
 				CellButton.Text = ""
 				UserSolvingSudokuMatrix(ButtonIndex - 1) = 0
