@@ -44,22 +44,22 @@ Module _Functions
     ''' </summary>
     Public Sub SetNumberArray()
         Dim i1, j1, randomgetal As Integer
-        Dim allowed As Boolean
+        Dim repeated As Boolean
         ReDim NumberArray(SSize - 1)
         AllNumbers = ""
         For i1 = 0 To SSize - 1
-            allowed = True
-            Do While allowed
+            repeated = True
+            Do While repeated
                 Randomize()
                 randomgetal = Int((SSize * Rnd()) + 1)
-                allowed = False
+                repeated = False
                 For j1 = 0 To i1
                     If randomgetal = NumberArray(j1) Then
-                        allowed = True
+                        repeated = True
                         Exit For
                     End If
                 Next
-                If allowed = False Then
+                If repeated = False Then
                     NumberArray(i1) = randomgetal
                     If i1 = 0 Then
                         AllNumbers = "*1*"
@@ -263,15 +263,13 @@ Module _Functions
     ''' the cycle reaches this cell's value, the two lines could exchange their values.
     ''' </summary>
     Public Function CheckCurrentCell(ByVal row As Integer, ByVal colomn As Integer) As Boolean
-        Dim found As Boolean
         Dim tempCheckNumberArray(9) As Integer
         Dim c, number, i, loopCounter As Integer
         For tempRow = 0 To 8
-            found = False
             loopCounter = 0
             If UserSudokuMatrix(tempRow * 9 + colomn) = 0 And Not tempRow = row And SameSegment(row, tempRow) Then
                 number = NumberRow(tempRow, colomn)
-                While found = False And loopCounter < 8 And number > -1
+                While loopCounter < 8 And number > -1
                     For j = 0 To 8
                         If j <> colomn Then
                             If NumberRow(row, j) = number And UserSudokuMatrix(row * 9 + j) = 0 And UserSudokuMatrix(tempRow * 9 + j) = 0 Then
@@ -285,8 +283,6 @@ Module _Functions
                     ' steps.
                     If number = NumberRow(tempRow, colomn) Then number = -1
                     If number = NumberRow(row, colomn) Then
-                        found = True
-
                         Return True
                     End If
                     loopCounter = loopCounter + 1
@@ -295,11 +291,10 @@ Module _Functions
         Next
 
         For tempColoumn = 0 To 8
-            found = False
             loopCounter = 0
             If UserSudokuMatrix(row * 9 + tempColoumn) = 0 And Not tempColoumn = colomn And SameSegment(colomn, tempColoumn) Then
                 number = NumberRow(row, tempColoumn)
-                While found = False And loopCounter < 8 And number > -1
+                While loopCounter < 8 And number > -1
                     For j = 0 To 8
                         If j <> row Then
                             If NumberRow(j, colomn) = number And UserSudokuMatrix(j * 9 + colomn) = 0 And UserSudokuMatrix(j * 9 + tempColoumn) = 0 Then
@@ -310,7 +305,6 @@ Module _Functions
                     Next
                     If number = NumberRow(row, tempColoumn) Then number = -1
                     If number = NumberRow(row, colomn) Then
-                        found = True
                         Return True
                     End If
                     loopCounter = loopCounter + 1
@@ -407,7 +401,7 @@ Module _Functions
     ''' </summary>
     Public Sub SetCellNumberList(ByVal i As Integer)
         Dim tempNumber As String
-        Dim tempNumberArray, LoopCounter As Integer
+        Dim numberCount, LoopCounter As Integer
         Dim cellString As String = ""
         AllowedNumberString = AllNumbers
 
@@ -438,19 +432,19 @@ Module _Functions
         If Not cellString = "" Then AllowedNumberString = cellString
         ' The count is the number of "*" minus one: "*3*7*" gives 2. An empty string gives -1,
         ' clamped to 0, so ReDim yields an empty array.
-        tempNumberArray = Len((AllowedNumberString)) - Len(Replace((AllowedNumberString), "*", "")) - 1
-        If tempNumberArray < 0 Then tempNumberArray = 0
-        ReDim AllowedNumber(0 To tempNumberArray - 1)
+        numberCount = Len(AllowedNumberString) - Len(Replace(AllowedNumberString, "*", "")) - 1
+        If numberCount < 0 Then numberCount = 0
+        ReDim AllowedNumber(0 To numberCount - 1)
 
-        tempNumberArray = 0
+        numberCount = 0
 
         Do While Not (AllowedNumberString = "")
             tempNumber = Left(AllowedNumberString, InStr(2, AllowedNumberString, "*"))
             AllowedNumberString = Replace(AllowedNumberString, tempNumber, "*")
             tempNumber = Replace(tempNumber, "*", "")
-            AllowedNumber(tempNumberArray) = CInt(tempNumber)
+            AllowedNumber(numberCount) = CInt(tempNumber)
             If AllowedNumberString = "*" Then AllowedNumberString = ""
-            tempNumberArray = tempNumberArray + 1
+            numberCount = numberCount + 1
         Loop
     End Sub
 
