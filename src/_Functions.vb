@@ -237,13 +237,13 @@ Module _Functions
     ''' hidden, so it never holds fewer slots than the unpicked cells.
     ''' </summary>
     Public Function Picknumber() As Integer
-        Dim tempCurrentUsedCells(0 To CurrentCells - 1) As Integer
+        Dim unpickedCells(0 To CurrentCells - 1) As Integer
         Dim y, x As Integer
         y = -1
         For x = 0 To 80
             If InStr(CurrentUsedCells, "*" & CStr(x) & "*") = 0 Then
                 y = y + 1
-                tempCurrentUsedCells(y) = x
+                unpickedCells(y) = x
             End If
         Next
         Randomize()
@@ -251,8 +251,8 @@ Module _Functions
         If CurrentUsedCells = "" Then
             CurrentUsedCells = "*"
         End If
-        CurrentUsedCells = CurrentUsedCells & CStr(tempCurrentUsedCells(x)) & "*"
-        Return tempCurrentUsedCells(x)
+        CurrentUsedCells = CurrentUsedCells & CStr(unpickedCells(x)) & "*"
+        Return unpickedCells(x)
     End Function
 
     ''' <summary>
@@ -656,15 +656,15 @@ Module _Functions
     ''' completed grid; on False, the cells tried are reset to 0.
     ''' </summary>
     Public Function CheckOtherSolution() As Boolean
-        Dim lastZero As Integer
+        Dim fewestCandidates As Integer
         Dim bestPref(9) As Integer
         Dim r, c As Integer
-        Dim best_downR, best_downC As Integer
+        Dim bestRow, bestColumn As Integer
         Dim found As Boolean
 
         ' 10 exceeds the largest possible count of 9, so still being 10 after the scan means no
         ' empty cell was found.
-        lastZero = 10
+        fewestCandidates = 10
         For r = 0 To 8
             For c = 0 To 8
                 If CheckSolution(r, c) = 0 Then
@@ -692,29 +692,29 @@ Module _Functions
                         End If
                     Next
 
-                    If counter < lastZero Then
-                        lastZero = counter
+                    If counter < fewestCandidates Then
+                        fewestCandidates = counter
                         bestPref = preference
-                        best_downR = r
-                        best_downC = c
+                        bestRow = r
+                        bestColumn = c
 
                     End If
                 End If
 
             Next
         Next
-        If lastZero = 10 Then
+        If fewestCandidates = 10 Then
             Return True
         End If
 
         ' An empty cell with no candidate means this branch cannot be completed.
-        If lastZero = 0 Then
+        If fewestCandidates = 0 Then
             Return False
         End If
 
         For i = 1 To 9
             If (bestPref(i) <> 0) Then
-                CheckSolution(best_downR, best_downC) = bestPref(i)
+                CheckSolution(bestRow, bestColumn) = bestPref(i)
                 found = CheckOtherSolution()
 
                 If found = True Then
@@ -724,7 +724,7 @@ Module _Functions
         Next
 
         ' Restores the cell so the caller's grid is unchanged after a failed branch.
-        CheckSolution(best_downR, best_downC) = 0
+        CheckSolution(bestRow, bestColumn) = 0
         Return (False)
     End Function
 
